@@ -68,7 +68,7 @@ Partial Class Theatre_TheatreCalendarView
             Dim sb As New System.Text.StringBuilder
             Dim Theatrecode As String = Param("TheatreCode").Trim
             Dim hocode As String = CType(HttpContext.Current.Session("HoCode"), String)
-            Dim ocode As String = CType(HttpContext.Current.Session("OuCode"), String)
+            Dim ocode As String = CType(HttpContext.Current.Session("OutletCode"), String)
             Dim filterstring As String = ""
 
             ' "0" is the "--All--" entry. An empty code loads tables for every theatre, and each

@@ -5,6 +5,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class theatre_theatrecalendarview_aspx
         Inherits Global.Theatre_TheatreCalendarView
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -191,10 +192,10 @@ Namespace ASP
             parser.AddParsedSubObject(link8)
             link9 = __BuildControl__control9()
             parser.AddParsedSubObject(link9)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 349, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(839, 6, True))
             link10 = __BuildControl__control10()
             parser.AddParsedSubObject(link10)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(349, 3636, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(925, 2116, True))
             link11 = __BuildControl__control11()
             parser.AddParsedSubObject(link11)
             parser.AddParsedSubObject(New LiteralControl("');" & vbCrLf & "            mywindow.document.write('"))
@@ -209,7 +210,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl("');" & vbCrLf & "            // mywindow.document.write('"))
             link15 = __BuildControl__control15()
             parser.AddParsedSubObject(link15)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3985, 3952, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3555, 1170, True))
             result = headControl
             Return result
         End Function
@@ -319,16 +320,16 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
             hidden = __BuildControlhidCurDate()
             parser.AddParsedSubObject(hidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7937, 496, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5308, 13, True))
             dropDown = __BuildControlddlTheatreList()
             parser.AddParsedSubObject(dropDown)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8433, 2175, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5521, 15, True))
             header = __BuildControlheaderhosname()
             parser.AddParsedSubObject(header)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
             details = __BuildControlhosDetails()
             parser.AddParsedSubObject(details)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(10608, 978, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5794, 11, True))
         End Sub
 
         <DebuggerNonUserCode()>
