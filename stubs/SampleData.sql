@@ -5,7 +5,7 @@ INSERT INTO hospital VALUES
 
 INSERT INTO theatre VALUES
     ('TH1', 'Main Theatre', 'OU1', 'HO1'),
-    ('TH2', 'Day Surgery Theatre', 'OU1', 'HO1'),
+    ('TH2', 'Eye & ENT Theatre', 'OU1', 'HO1'),
     ('TH3', 'Cardiac Theatre', 'OU2', 'HO1');
 
 INSERT INTO operating_table VALUES
@@ -19,6 +19,7 @@ INSERT INTO theatre_booking VALUES
     ('TH1', 'OT1', current_date + time '13:00', current_date + time '14:30', 1.50, 'hernia repair', 'ARD'),
     ('TH1', 'OT2', current_date + 1 + time '09:00', current_date + 1 + time '12:00', 3.00, 'knee replacement', 'POR'),
     ('TH1', 'OT2', current_date + 2 + time '10:00', current_date + 2 + time '11:00', 1.00, 'carpal tunnel release', 'ANS'),
+    ('TH1', 'OT2', current_date + time '16:00', current_date + time '16:30', 0.50, 'skin biopsy', 'CNL'),
     ('TH2', 'OT3', current_date + 3 + time '08:00', current_date + 3 + time '08:45', 0.75, 'cataract surgery', 'SRS'),
     ('TH2', 'OT3', current_date - 1 + time '15:00', current_date - 1 + time '16:00', 1.00, 'tonsillectomy', 'SRC'),
     ('TH1', 'OT1', current_date + 8 + time '11:00', current_date + 8 + time '13:00', 2.00, 'gallbladder removal', 'POE'),
