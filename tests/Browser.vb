@@ -6,7 +6,8 @@ Imports System.Web.Script.Serialization
 Public Class Browser
     Public Const Site As String = "http://127.0.0.1:8080"
     Public Const Page As String = Site & "/Theatre/TheatreCalendarView.aspx"
-    Public Shared ReadOnly LogFile As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src", "App_Data", "ErrorLog.txt"))
+    Public Shared ReadOnly SiteRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src"))
+    Public Shared ReadOnly LogFile As String = Path.Combine(SiteRoot, "App_Data", "ErrorLog.txt")
 
     Private ReadOnly _client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer, .AllowAutoRedirect = False})
 

@@ -27,6 +27,22 @@ Public Class CalendarTests
         Next
     End Sub
 
+    ''' <summary>The markup text after the last <paramref name="after"/> and before the last <paramref name="before"/>.</summary>
+    Private Shared Function Between(ByVal text As String, ByVal after As String, ByVal before As String) As String
+        Dim start As Integer = text.LastIndexOf(after, StringComparison.Ordinal) + after.Length
+        Return text.Substring(start, text.LastIndexOf(before, StringComparison.Ordinal) - start)
+    End Function
+
+    <Fact>
+    Public Sub PageCarriesItsScriptWeekControlsAndPrintAreaIntact()
+        Dim page As String = Browser.SignedIn("HoCode=HO1&OutletCode=OU1").GetText(Browser.Page)
+        Dim markup As String = File.ReadAllText(Path.Combine(Browser.SiteRoot, "Theatre", "TheatreCalendarView.aspx"))
+        Assert.Contains(Between(markup, "href=""../css/NSStyle.css"" type=""text/css"" />", "</head>"), page)
+        Assert.Contains(Between(markup, "</asp:DropDownList>", "<h1"), page)
+        Assert.Contains(Between(markup, "</span>", "</ContentTemplate>"), page)
+        Assert.Contains("jQuery", New Browser().GetText(Browser.Site & "/js/jquerylatest.js"))
+    End Sub
+
     <Fact>
     Public Sub LoadCalendarViewShowsSevenDaysAndTheBookingsInTheirCells()
         Dim grid As String = Browser.SignedIn("HoCode=HO1&OutletCode=OU1").Grid("TH1", Browser.Today("dd/MM/yyyy"))

@@ -210,7 +210,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl("');" & vbCrLf & "            // mywindow.document.write('"))
             link15 = __BuildControl__control15()
             parser.AddParsedSubObject(link15)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3555, 1170, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3555, 2088, True))
             result = headControl
             Return result
         End Function
@@ -320,16 +320,16 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
             hidden = __BuildControlhidCurDate()
             parser.AddParsedSubObject(hidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5308, 13, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6226, 13, True))
             dropDown = __BuildControlddlTheatreList()
             parser.AddParsedSubObject(dropDown)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5521, 15, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6439, 357, True))
             header = __BuildControlheaderhosname()
             parser.AddParsedSubObject(header)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
             details = __BuildControlhosDetails()
             parser.AddParsedSubObject(details)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5794, 11, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7054, 70, True))
         End Sub
 
         <DebuggerNonUserCode()>

@@ -96,6 +96,30 @@
                    "overflow-y": "auto"
                });
          }
+
+         function CallPageMethod(method, data, done) {
+             $.ajax({
+                 type: "POST",
+                 url: "TheatreCalendarView.aspx/" + method,
+                 data: JSON.stringify(data),
+                 contentType: "application/json; charset=utf-8",
+                 dataType: "json",
+                 success: function (result) { done(result.d); }
+             });
+         }
+
+         function ChangeTables(ddl) {
+             CallPageMethod("LoadCalendarView", { Param: { TheatreCode: $(ddl).val(), CurrentDate: $("#hidCurDate").val()} }, function (grid) {
+                 $("#divCalendar").html(grid);
+             });
+         }
+
+         function ChangeWeek(method) {
+             CallPageMethod(method, { Data: $("#hidCurDate").val() }, function (date) {
+                 $("#hidCurDate").val(date);
+                 ChangeTables($("#ddlTheatreList"));
+             });
+         }
     </script>
 </head>
 <body>
@@ -114,12 +138,16 @@
             <asp:DropDownList ID="ddlTheatreList" Style="width: 30%;" onchange="ChangeTables(this);" runat="server">
                 <asp:ListItem Text="--Select--"></asp:ListItem>
             </asp:DropDownList>
+            <input type="button" id="btnPrevWeek" value="Previous week" onclick="ChangeWeek('SetPrevDate');" />
+            <input type="button" id="btnNextWeek" value="Next week" onclick="ChangeWeek('SetNextDate');" />
+            <a id="lnkPrint" href="javascript:PrintElemForBilling();">Print</a>
 
-
+            <div id="lnkDownloadCLicknow">
             <h1 id="headerhosname" runat="server" style="font-size: 20px; padding: 0; line-height: 0px; margin-bottom: 10px;">
                                     </h1>
                                 <span id="hosDetails" runat="server" style="font-size: 14px;"></span>
-
+            <div id="divCalendar"></div>
+            </div>
 
         </ContentTemplate>
     </asp:UpdatePanel>
