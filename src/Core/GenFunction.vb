@@ -6,7 +6,7 @@ Namespace Cylaza.Sysatro.CAS.Core
     Public Class GenFunction
         ''' <summary>Sends a browser whose session holds nothing to the sign-in page.</summary>
         Public Sub CheckSession()
-            If HttpContext.Current.Session Is Nothing OrElse HttpContext.Current.Session.Count = 0 Then
+            If HttpContext.Current.Session.Count = 0 Then
                 HttpContext.Current.Response.Redirect("~/Login.aspx")
             End If
         End Sub
