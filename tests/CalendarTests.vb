@@ -102,7 +102,7 @@ Public Class CalendarTests
     <Fact>
     Public Sub UnreadableCurrentDateStartsTodayAndMissingKeyGivesNothing()
         Dim b As Browser = Browser.SignedIn("HoCode=HO1&OutletCode=OU1")
-        Assert.Contains(Date.Today.ToString("dddd, dd MMM yyyy", Globalization.CultureInfo.InvariantCulture), b.Grid("TH1", "2026-12-31").Split({"</th>"}, StringSplitOptions.None)(1))
+        Assert.Contains(Browser.Today("dddd, dd MMM yyyy"), b.Grid("TH1", "2026-12-31").Split({"</th>"}, StringSplitOptions.None)(1))
         Assert.Equal("", b.CallMethod("LoadCalendarView", "{""Param"":{""TheatreCode"":""TH1""}}"))
     End Sub
 
