@@ -156,7 +156,8 @@ Partial Class Theatre_TheatreCalendarView
             sb.AppendLine("</table>")
             Return sb.ToString
         Catch ex As Exception
-            ' Any failure yields an empty string, so the caller gets no grid and no error text.
+            ' Any failure is logged and yields an empty string, so the caller gets no grid.
+            Call New GenFunction().AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return ""
         End Try
     End Function
