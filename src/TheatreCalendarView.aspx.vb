@@ -120,14 +120,14 @@ Partial Class Theatre_TheatreCalendarView
                 For Cnt As Integer = 0 To DaysDef
                     ColEachW = 92 / 7
                     sb.AppendLine("<td style='width:" & ColEachW & "%;'>")
-                    Dim dtTheatreList As DataTable
+                    Dim dtBookingList As DataTable
                     '----- Load the Booking List
-                    dtTheatreList = objTheatreBLL.GetAppointmentDetails(curDate.AddDays(Cnt), ocode, hocode)
+                    dtBookingList = objTheatreBLL.GetAppointmentDetails(curDate.AddDays(Cnt), ocode, hocode)
 
                     filterstring = "[TH_CODE]='" & dtr("TH_CODE").ToString.Trim & "' AND "
                     filterstring = filterstring & " [OT_CODE]='" & dtr("OT_CODE").ToString.Trim & "'"
                     ' Bookings are sorted by start time within the cell.
-                    For Each bkgRow As DataRow In dtTheatreList.Select(filterstring, "TBD_DATE ASC")
+                    For Each bkgRow As DataRow In dtBookingList.Select(filterstring, "TBD_DATE ASC")
                         sb.AppendLine("<div class='TimeDiv'>" & New GenFunction().GetDateString(bkgRow("TBD_DATE"), "hh:mm tt") & " - " & New GenFunction().GetDateString(bkgRow("TBD_ENDDATE"), "hh:mm tt") & "</div>")
                         sb.AppendLine("<div class='SurgeryHourDiv' title='Surgery Duration'>" & HttpUtility.HtmlEncode(Convert.ToString(bkgRow("THN_HOURS"))) & "</div>")
                         sb.AppendLine("<div class='SurgeryNameDiv' title='Surgery Name'>" & HttpUtility.HtmlEncode(StrConv(Convert.ToString(bkgRow("SRC_DESC")), VbStrConv.ProperCase)) & "</div>")
