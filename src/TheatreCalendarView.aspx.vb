@@ -128,7 +128,7 @@ Partial Class Theatre_TheatreCalendarView
                     filterstring = filterstring & " [OT_CODE]='" & dtr("OT_CODE").ToString.Trim & "'"
                     ' Bookings are sorted by start time within the cell.
                     For Each bkgRow As DataRow In dtBookingList.Select(filterstring, "TBD_DATE ASC")
-                        sb.AppendLine("<div class='TimeDiv'>" & New GenFunction().GetDateString(bkgRow("TBD_DATE"), "hh:mm tt") & " - " & New GenFunction().GetDateString(bkgRow("TBD_ENDDATE"), "hh:mm tt") & "</div>")
+                        sb.AppendLine("<div class='TimeDiv'>" & _genFun.GetDateString(bkgRow("TBD_DATE"), "hh:mm tt") & " - " & _genFun.GetDateString(bkgRow("TBD_ENDDATE"), "hh:mm tt") & "</div>")
                         sb.AppendLine("<div class='SurgeryHourDiv' title='Surgery Duration'>" & HttpUtility.HtmlEncode(Convert.ToString(bkgRow("THN_HOURS"))) & "</div>")
                         sb.AppendLine("<div class='SurgeryNameDiv' title='Surgery Name'>" & HttpUtility.HtmlEncode(StrConv(Convert.ToString(bkgRow("SRC_DESC")), VbStrConv.ProperCase)) & "</div>")
                         ' A status not listed here renders no status block. ARD is shown as ARR.
@@ -167,8 +167,7 @@ Partial Class Theatre_TheatreCalendarView
         _genFun.ConvertToDate(Data, CurDate, "dd/MM/yyyy")
         ' Moves forward exactly seven days, so the grid keeps starting on the same weekday.
         CurDate = CurDate.AddDays(7)
-        Dim strDate As String = _genFun.GetDateString(CurDate, "dd/MM/yyyy")
-        Return strDate
+        Return _genFun.GetDateString(CurDate, "dd/MM/yyyy")
     End Function
     <WebMethod()> Public Shared Function SetPrevDate(ByVal Data As String) As String
         Dim _genFun As New GenFunction
@@ -176,8 +175,7 @@ Partial Class Theatre_TheatreCalendarView
         _genFun.ConvertToDate(Data, CurDate, "dd/MM/yyyy")
         ' Moves back exactly seven days, mirroring SetNextDate.
         CurDate = CurDate.AddDays(-7)
-        Dim strDate As String = _genFun.GetDateString(CurDate, "dd/MM/yyyy")
-        Return strDate
+        Return _genFun.GetDateString(CurDate, "dd/MM/yyyy")
     End Function
 
     Private Sub LoadHospitalInfo()
