@@ -1,7 +1,6 @@
 Imports System.Web
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
-Imports Cylaza.Sysatro.CAS.Domain
 Imports Cylaza.Sysatro.CAS.Core
 Imports System.Web.Script.Serialization
 Imports System.Web.Services
@@ -179,7 +178,6 @@ Partial Class Theatre_TheatreCalendarView
     End Function
 
     Private Sub LoadHospitalInfo()
-        Dim objCriteria As New Criteria()
         Dim objHospitalBLL As New HospitalBLL()
         Dim dtHospital As DataTable = objHospitalBLL.RetrieveAsDt()
 

@@ -1,4 +1,0 @@
-Namespace Cylaza.Sysatro.CAS.Domain
-    Public Class Criteria
-    End Class
-End Namespace
