@@ -27,8 +27,7 @@ Namespace ASP
 
         Protected Overrides ReadOnly Property SupportAutoEvents As Boolean
             Get
-                Dim result As Boolean = False
-                Return result
+                Return False
             End Get
         End Property
 
@@ -393,8 +392,7 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Public Overrides Function GetTypeHashCode() As Integer
-            Dim result As Integer = -566980203
-            Return result
+            Return -566980203
         End Function
 
         <DebuggerNonUserCode()>
